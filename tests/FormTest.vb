@@ -3,25 +3,31 @@
 ''' <summary>
 ''' Base of the tests that drive a program's real frmMain as a user would. It keeps what the
 ''' stand-in mount is told (its lines on standard output), closes each message box a click opens
-''' and counts them, and starts every test with no saved settings.
+''' and counts them, and starts and ends every test with no saved settings.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
 
     Protected ReadOnly Log As New IO.StringWriter
+    Private ReadOnly _AppName As String
     Protected Boxes As New List(Of String)
     Private ReadOnly _Out As IO.TextWriter = Console.Out
     Private ReadOnly _BoxCloser As New Timer With {.Interval = 50}
 
     Protected Sub New(appName As String)
-        Try
-            DeleteSetting(appName)
-        Catch ex As ArgumentException
-            ' nothing saved yet
-        End Try
+        _AppName = appName
+        DeleteSettings()
         Console.SetOut(Log)
         AddHandler _BoxCloser.Tick, AddressOf CloseBoxes
         _BoxCloser.Start()
+    End Sub
+
+    Private Sub DeleteSettings()
+        Try
+            DeleteSetting(_AppName)
+        Catch ex As ArgumentException
+            ' nothing saved
+        End Try
     End Sub
 
     Private Sub CloseBoxes(sender As Object, e As EventArgs)
@@ -48,12 +54,41 @@ Public MustInherit Class FormTest
         Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target)
     End Function
 
-    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+    ''' <summary>
+    ''' Starts the built program as the README does, with -connect, and returns what it wrote to
+    ''' standard output once that holds the line, or after 20 seconds. Standard error must stay empty.
+    ''' </summary>
+    Protected Shared Function StartWithConnect(exe As String, line As String) As String
+        Dim output As New Text.StringBuilder
+        Dim p As New Process With {.StartInfo = New ProcessStartInfo("mono", exe & " -connect") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True,
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}}
+        AddHandler p.OutputDataReceived, Sub(sender, e)
+                                             SyncLock output
+                                                 output.AppendLine(e.Data)
+                                             End SyncLock
+                                         End Sub
+        p.Start()
+        p.BeginOutputReadLine()
+        WaitFor(Function()
+                    SyncLock output
+                        Return output.ToString.Contains(line)
+                    End SyncLock
+                End Function, 20)
+        p.Kill()
+        Assert.Equal("", p.StandardError.ReadToEnd)
+        SyncLock output
+            Return output.ToString
+        End SyncLock
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
         _BoxCloser.Dispose()
         Console.SetOut(_Out)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Dispose()
         Next
+        DeleteSettings()
     End Sub
 
 End Class

@@ -8,16 +8,23 @@ Public Class ApTimerStartTests
 
     <Fact>
     Public Sub LoadsSavedSettingsAndConnects()
+        SaveSetting("ApTimer", "Timer", "Hours", "2")
         SaveSetting("ApTimer", "Timer", "Minutes", "25")
+        SaveSetting("ApTimer", "Timer", "Seconds", "7")
+        SaveSetting("ApTimer", "Timer", "Action", "0")
         Dim f As New ApTimer.frmMain
         f.Show()
         Assert.StartsWith("Astro-Physics V2 Driver Timer - v", f.Text)
-        Assert.Equal(25D, f.nudMins.Value)
+        Assert.Equal({2D, 25D, 7D}, {f.nudHours.Value, f.nudMins.Value, f.nudSecs.Value})
+        Assert.Equal("Stop Tracking", f.cbxTimerAction.Text)
 
         f.btnConnectScope.PerformClick()
 
         Assert.Equal("Disconnect", f.btnConnectScope.Text)
-        Assert.Contains("Connected True", Log.ToString)
+        Assert.Equal(Color.LightGreen, f.btnConnectScope.BackColor)
+        Assert.True(f.btnStartCountdown.Enabled)
+        Assert.False(f.btnDriverSettings.Enabled)
+        Assert.Contains("Connected True" & vbLf & "CommandString V", Log.ToString)
         Assert.Empty(Boxes)
     End Sub
 

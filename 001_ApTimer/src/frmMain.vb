@@ -122,7 +122,7 @@ Public Class frmMain
                 MsgBox("Error connecting to Telescope: " & ex.Message)
                 ' Release a half-set-up object so the next Connect starts from a new one.
                 If _Telescope IsNot Nothing Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(_Telescope)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(_Telescope) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(_Telescope)
                     _Telescope = Nothing
                 End If
                 btnConnectScope.Enabled = True
@@ -136,10 +136,10 @@ Public Class frmMain
                     Catch ex As Exception
                         'ignore any exceptions here
                     End Try
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(_Telescope)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(_Telescope) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(_Telescope)
                 End If
             Catch ex As Exception
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(_Telescope)
+                If System.Runtime.InteropServices.Marshal.IsComObject(_Telescope) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(_Telescope)
                 MsgBox("Error releasing telescope COM object: " & ex.Message)
                 btnConnectScope.Enabled = True
             Finally
