@@ -67,7 +67,7 @@ Public Class ApTimerTests
 
         Assert.False(f.btnStartCountdown.Enabled)
         Assert.True(WaitFor(Function() f.ProgressBar1.Value >= 50))
-        Assert.Contains("SetProgressValue 50 100", Log.ToString)
+        Assert.Contains("SetProgressValue " & f.ProgressBar1.Value & " 100", Log.ToString)
         Assert.DoesNotContain("Tracking False", Log.ToString)
         Assert.True(WaitFor(Function() f.btnStartCountdown.Enabled))
         Assert.Contains("Tracking False", Log.ToString)

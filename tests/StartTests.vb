@@ -40,15 +40,27 @@ Public Class APJogStartTests
     <Fact>
     Public Sub LoadsSavedSettingsAndConnects()
         SaveSetting("APJog", "Settings", "nudMoveDistance", "2.5")
+        SaveSetting("APJog", "Settings", "cbxMoveUnits", "2")
+        SaveSetting("APJog", "Settings", "chkOnTop", "True")
         Dim f As New APJog.frmMain
         f.Show()
         Assert.StartsWith("Astro-Physics Jog Scope - v", f.Text)
         Assert.Equal(2.5D, f.nudMoveDistance.Value)
+        Assert.Equal("Seconds", f.cbxMoveUnits.Text)
+        Assert.True(f.chkOnTop.Checked)
+        Assert.NotNull(PrivateField(f, "_Util"))
+        Assert.False(f.btnNorth.Enabled Or f.btnStop.Enabled)
 
         f.btnConnect.PerformClick()
 
-        Assert.True(f.btnNorth.Enabled)
         Assert.Contains("Connected True", Log.ToString)
+        Assert.Equal("00h  00m  00.0s", f.lblRA.Text)
+        Assert.Equal("+00d  00m  00s", f.lblDec.Text)
+        For Each b As Button In {f.btnNorth, f.btnNorthEast, f.btnEast, f.btnSouthEast, f.btnSouth, f.btnSouthWest, f.btnWest, f.btnNorthWest, f.btnStop, f.btnCalibrateNSEW, f.btnDisconnect}
+            Assert.True(b.Enabled, b.Name)
+        Next
+        Assert.False(f.btnConnect.Enabled)
+        Assert.True(f.tmrQueryRADec.Enabled)
         Assert.Empty(Boxes)
     End Sub
 

@@ -229,7 +229,7 @@ Public Class frmMain
                 Try
                     _Scope.Connected = False
                     ' Releases the COM reference now rather than waiting for garbage collection.
-                    nRet = System.Runtime.InteropServices.Marshal.ReleaseComObject(_Scope)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(_Scope) Then nRet = System.Runtime.InteropServices.Marshal.ReleaseComObject(_Scope)
                 Catch ex As Exception
                     MsgBox("Error occurred when disconnecting from the AP V2 Driver: " & ex.Message)
                 End Try
@@ -471,8 +471,10 @@ Public Class frmMain
     Private Sub cbxMoveUnits_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbxMoveUnits.MouseLeave
         ' Restores the on-top state saved on click and re-enables the checkbox. This save also
         ' goes through CheckedChanged.
-        Me.chkOnTop.Checked = _TopMostSave
-        Me.chkOnTop.Enabled = True
+        If Not Me.chkOnTop.Enabled Then
+            Me.chkOnTop.Checked = _TopMostSave
+            Me.chkOnTop.Enabled = True
+        End If
     End Sub
 
     Private Sub cbxMoveUnits_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxMoveUnits.SelectedIndexChanged
