@@ -10,7 +10,7 @@ Public MustInherit Class FormTest
 
     Protected ReadOnly Log As New IO.StringWriter
     Private ReadOnly _AppName As String
-    Protected Boxes As New List(Of String)
+    Protected ReadOnly Boxes As New List(Of String)
     Private ReadOnly _Out As IO.TextWriter = Console.Out
     Private ReadOnly _BoxCloser As New Timer With {.Interval = 50}
 
