@@ -49,7 +49,7 @@ Public Class frmMain
         For Each s As String In My.Application.CommandLineArgs
             Select Case s.ToLower
                 Case "-connect"
-                    btnConnectScope.PerformClick()
+                    btnConnectScope_Click(btnConnectScope, EventArgs.Empty)
             End Select
         Next
 
@@ -202,18 +202,18 @@ Public Class frmMain
         ' Elapsed time comes from the Stopwatch, not from counting ticks, so late ticks do not
         ' make the countdown drift.
         _StopWatch = Stopwatch.StartNew
+        ' Started before the first update, so with 00:00:00 set the update stops it again.
+        tmrUpdate.Start()
         ' Update at once instead of waiting for the first tick. With 00:00:00 set, the action runs
         ' immediately.
         UpdateTimer()
-
-        tmrUpdate.Start()
 
     End Sub
 
     Private Sub btnStopCountdown_Click(sender As System.Object, e As System.EventArgs) Handles btnStopCountdown.Click
         tmrUpdate.Stop()
         btnStopCountdown.Enabled = False
-        btnStartCountdown.Enabled = True
+        UpdateButtons()
 
 
         btnStartCountdown.BackColor = Color.LightGreen
@@ -271,7 +271,7 @@ Public Class frmMain
         If CurrentTime.TotalSeconds > 0.0 Then
 
             lblCountdown.Text = _
-                CurrentTime.Hours.ToString.PadLeft(2, "0") & " : " & _
+                Fix(CurrentTime.TotalHours).ToString.PadLeft(2, "0") & " : " & _
                 CurrentTime.Minutes.ToString.PadLeft(2, "0") & " : " & _
                 CurrentTime.Seconds.ToString.PadLeft(2, "0")
 
@@ -298,7 +298,7 @@ Public Class frmMain
             PerformAction()
 
             btnStopCountdown.Enabled = False
-            btnStartCountdown.Enabled = True
+            UpdateButtons()
             btnStartCountdown.BackColor = Color.LightGreen
             btnStopCountdown.BackColor = m_cButtonBackColor
             btnStopCountdown.ForeColor = m_cButtonForeColor

@@ -42,7 +42,7 @@ Public Class frmMain
         For Each s As String In My.Application.CommandLineArgs
             ' Runs before _FormLoaded is set, so a connect from the command line happens during
             ' form load.
-            If s.ToLower = "-connect" Then btnConnect.PerformClick()
+            If s.ToLower = "-connect" Then btnConnect_Click(btnConnect, EventArgs.Empty)
         Next
 
         ' Let the rest of the form know that loading is done
@@ -157,8 +157,10 @@ Public Class frmMain
 
     Private Sub EnableMoveButtons(ByVal bEnable As Boolean, Optional ByVal bDoStopButtonToo As Boolean = False)
 
-        ' If the move buttons already match bEnable, nothing changes, and that includes the STOP
-        ' button.
+        ' Enable/Disable the STOP button
+        If bDoStopButtonToo Then btnStop.Enabled = bEnable
+
+        ' If the move buttons already match bEnable, nothing else changes.
         If btnNorth.Enabled = bEnable Then Return
 
         ' Enable/Disable the move buttons
@@ -171,9 +173,6 @@ Public Class frmMain
         btnSouthEast.Enabled = bEnable
         btnSouthWest.Enabled = bEnable
         btnCalibrateNSEW.Enabled = bEnable
-
-        ' Enable/Disable the STOP button
-        If bDoStopButtonToo Then btnStop.Enabled = bEnable
 
 
     End Sub
@@ -205,6 +204,9 @@ Public Class frmMain
 
         Catch ex As Exception
             MsgBox("Error connecting to the AP V2 Driver: " & ex.Message)
+            ' Release a half-set-up object so the next Connect starts from a new one.
+            If _Scope IsNot Nothing AndAlso System.Runtime.InteropServices.Marshal.IsComObject(_Scope) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(_Scope)
+            _Scope = Nothing
 
             ' Re-enabled this to let them mess with things
             btnConnect.Enabled = True
@@ -502,7 +504,7 @@ Public Class frmMain
             sTmp = _Scope.CommandString("RAW,AutoCalibrateNSEW", True)
 
         Catch ex As Exception
-            MsgBox("Error sending command: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.MsgBoxSetForeground)
+            MsgBox("Error sending command: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
 
             Return
         End Try
