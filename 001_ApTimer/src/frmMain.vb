@@ -11,7 +11,7 @@ Public Class frmMain
     Dim _Telescope As Object = Nothing
     Dim _MountVersion As String = ""
     Dim m_cButtonBackColor As Color
-    Dim _AppName As Object = "ApTimer"
+    Dim _AppName As String = "ApTimer"
     Dim _StopWatch As Stopwatch
     Dim m_cOriginalBackColor As Color
     Dim m_cButtonForeColor As System.Drawing.Color
@@ -110,7 +110,7 @@ Public Class frmMain
                 _Telescope.Connected = True
                 _MountVersion = _Telescope.CommandString("V")
 
-                'we succeeded so lets set the connect button to within the display and chanexe caption
+                'we succeeded so lets color the connect button and change its caption
                 m_cButtonBackColor = sender.BackColor
                 btnConnectScope.Text = "Disconnect"
 
@@ -346,9 +346,8 @@ Public Class frmMain
     ''' Nothing argument, are ignored, and the caller's variable is always cleared through ByRef.
     ''' </summary>
     Public Sub ReleaseCOMObject(ByRef pobj As Object)
-        Dim nRefs As Integer = 0
         Try
-            nRefs = System.Runtime.InteropServices.Marshal.FinalReleaseComObject(pobj)
+            System.Runtime.InteropServices.Marshal.FinalReleaseComObject(pobj)
         Catch
         Finally
             pobj = Nothing

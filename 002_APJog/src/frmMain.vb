@@ -217,8 +217,6 @@ Public Class frmMain
 
     Private Sub btnDisconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnect.Click
 
-        Dim nRet As Integer
-
         ' Disable the Disconnect button so user's don't try again while we're processing this request (or to prevent
         ' them from trying to do it again).
         btnDisconnect.Enabled = False
@@ -231,7 +229,7 @@ Public Class frmMain
                 Try
                     _Scope.Connected = False
                     ' Releases the COM reference now rather than waiting for garbage collection.
-                    If System.Runtime.InteropServices.Marshal.IsComObject(_Scope) Then nRet = System.Runtime.InteropServices.Marshal.ReleaseComObject(_Scope)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(_Scope) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(_Scope)
                 Catch ex As Exception
                     MsgBox("Error occurred when disconnecting from the AP V2 Driver: " & ex.Message)
                 End Try
@@ -498,10 +496,9 @@ Public Class frmMain
     End Sub
 
     Private Sub btnCalibrateNSEW_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalibrateNSEW.Click
-        Dim sTmp As String
         Try
             ' Send the command
-            sTmp = _Scope.CommandString("RAW,AutoCalibrateNSEW", True)
+            _Scope.CommandString("RAW,AutoCalibrateNSEW", True)
 
         Catch ex As Exception
             MsgBox("Error sending command: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground)
